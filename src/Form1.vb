@@ -40,14 +40,25 @@ Public Class Form1
         Dim frame As New torravel
         Dim pln As New plan
         Dim hex1 As String() = _hexmili1(cmbsize.SelectedIndex)
+        Dim items As String() = {Mid(hex1(0), 2), txtlength.Text, txtid.Text, "", "", _
+                                 txtend.Text, txtside.Text, txtscale.Text, txtnudge1.Text, txtnudge2.Text}
 
-        For Each item As String In New String() {Mid(hex1(0), 2), txtlength.Text, txtid.Text, "", "", _
-                                                  txtend.Text, txtside.Text, txtscale.Text, txtnudge1.Text, txtnudge2.Text}
+        For Each item As String In items
             frame.txtnum(item)
-            pln.txtnum(item)
         Next
         For Each item As String In _material(cmbmaterial.SelectedIndex)
             frame.materialcsv(item)
+        Next
+
+        ' The A4 sheet is 210 x 297 sheet units at 4 px each. doplan disposes the Graphics.
+        Dim sheet As New Bitmap(840, 1188)
+        Dim g As Graphics = Graphics.FromImage(sheet)
+        g.Clear(Color.White)
+        frame.doframe(g)
+        ' plan's items are queued only once doframe has returned, so a number that doframe
+        ' cannot read leaves none of them behind for the next click.
+        For Each item As String In items
+            pln.txtnum(item)
         Next
         For Each item As String In hex1
             pln.hexmili1(item)
@@ -59,12 +70,6 @@ Public Class Form1
                 Next
             End If
         Next
-
-        ' The A4 sheet is 210 x 297 sheet units at 4 px each. doplan disposes the Graphics.
-        Dim sheet As New Bitmap(840, 1188)
-        Dim g As Graphics = Graphics.FromImage(sheet)
-        g.Clear(Color.White)
-        frame.doframe(g)
         pln.doplan(g)
         picsheet.Image = sheet
     End Sub

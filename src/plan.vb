@@ -19,6 +19,7 @@ Public Class plan
     Private Shared _fonts As FontStyle '図面表示するフォントスタイル
 
     Public Sub doplan(ByVal g As Graphics)
+        Try
         Dim sss As Decimal = PIX_SIZE '文字サイズ
         Dim Ff As New Font(_gosic, CDec(_txt(0)), _fonts) 'フォント２
         Dim Ff2 As New Font(_gosic, CDec(_txt(1)), _fonts) 'フォント３
@@ -233,6 +234,7 @@ Public Class plan
             _pbp(1) = New Pen(Color.Black, 2)
 
             g.DrawLine(_pbp(1), nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 15 * txtpix, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 20 * txtpix, y + Hex2 / 2 + 15 * txtpix)
+            _pbp(1).Dispose()
         End If
         g.DrawString("30°", Fff, Brushes.Black, nbase2, y + dkp / 2 + 11 * txtpix)
 
@@ -309,14 +311,20 @@ Public Class plan
         g.RotateTransform(270)
         g.DrawString("Φ" & _hexmili1(11), Fff, Brushes.Black, 0, 0)
 
-        ' This disposes the caller's Graphics, and the four lists are emptied, so every call
-        ' needs a fresh Graphics and the data must be loaded again. _txt is kept, so its first
-        ' four entries set the fonts on every later call.
+        Ff.Dispose()
+        Ff2.Dispose()
+        Fff.Dispose()
+        Ffff.Dispose()
+        ' This disposes the caller's Graphics, and the four lists are emptied, also when an item
+        ' cannot be read, so every call needs a fresh Graphics and the data must be loaded again.
+        ' _txt is kept, so its first four entries set the fonts on every later call.
         g.Dispose()
+        Finally
         _pbp.Clear()
         _txtnum.Clear()
         _hexmili1.Clear()
         _hexmili2.Clear()
+        End Try
     End Sub
 
     ''' <summary>

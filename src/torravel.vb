@@ -17,6 +17,7 @@ Public Class torravel
     ''' number items are needed. Items 0, 1 and 7 must convert with CDec, or the call throws.
     ''' </summary>
     Sub doframe(ByVal g As Graphics)
+        Try
         Dim pixsize As Decimal = PIX_SIZE
         Dim pen As New Pen(Color.Black, 1)
         Dim pen2 As New Pen(Color.Black, 2)
@@ -198,10 +199,21 @@ Public Class torravel
 
         End If
 
-        ' The lists are emptied only after all drawing has finished. The next call needs every
-        ' item added again in the same order, because doframe reads them by position.
+        mincho.Dispose()
+        companyname.Dispose()
+        companyframe.Dispose()
+        font3.Dispose()
+        fontk.Dispose()
+        ' pen2 stays undisposed, because plan draws with it as _pbp(1) after this call.
+        pen.Dispose()
+        pen3.Dispose()
+        Finally
+        ' The lists are emptied after drawing, and also when an item cannot be read. The next
+        ' call needs every item added again in the same order, because doframe reads them by
+        ' position.
         _txtnum.Clear()
         _materialcsv.Clear()
+        End Try
     End Sub
     ''' <summary>
     ''' The order of these calls decides the index each item gets in doframe.

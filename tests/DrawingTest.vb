@@ -91,8 +91,15 @@ Public Class DrawingTest
         form.Show()
         CType(form.Controls.Find("cmbsize", True)(0), ComboBox).SelectedItem = "M8"
         CType(form.Controls.Find("cmbmaterial", True)(0), ComboBox).SelectedIndex = 1
+        Dim draw As Button = CType(form.Controls.Find("btndraw", True)(0), Button)
+        ' A number that doplan, then one that doframe, cannot read leaves no items behind.
+        form.Controls.Find("txtend", True)(0).Text = "x"
+        Assert.Throws(Of InvalidCastException)(Sub() draw.PerformClick())
+        form.Controls.Find("txtend", True)(0).Text = "25"
+        form.Controls.Find("txtlength", True)(0).Text = "4a"
+        Assert.Throws(Of InvalidCastException)(Sub() draw.PerformClick())
         form.Controls.Find("txtlength", True)(0).Text = "45"
-        CType(form.Controls.Find("btndraw", True)(0), Button).PerformClick()
+        draw.PerformClick()
         Dim sheet As Bitmap = CType(form.Controls.Find("picsheet", True)(0), PictureBox).Image
         form.Close()
         Assert.True(dark(sheet, 48, 600))
