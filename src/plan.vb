@@ -20,21 +20,17 @@ Public Class plan
 
     Public Sub doplan(ByVal g As Graphics)
         Try
-        Dim sss As Decimal = PIX_SIZE '文字サイズ
         Dim Ff As New Font(_gosic, CDec(_txt(0)), _fonts) 'フォント２
         Dim Ff2 As New Font(_gosic, CDec(_txt(1)), _fonts) 'フォント３
         Dim Fff As New Font(_gosic, CDec(_txt(2)), _fonts)
         Dim Ffff As New Font(_gosic, CDec(_txt(3)), _fonts)
-        Dim ys As Decimal = sss
         Dim y0 As Decimal = 120
-        Dim y As Decimal = y0 * ys
-        Dim sm As Decimal = sss '単位表示
+        Dim y As Decimal = y0 * PIX_SIZE
 
         ' _txtnum(7) is the scale factor that every millimetre value is multiplied by. nbase
         ' is the centre of the end view and nbase2 is the bearing face of the side view.
         Dim nbase As Decimal = _txtnum(5) * _txtnum(7) '左線位置
         Dim nbase2 As Decimal = _txtnum(6) * _txtnum(7) '中心線位置
-        Dim nbase3 As Decimal = _txtnum(7) * _txtnum(7) '右線位置
 
         Dim MHx As String = _hexmili1(0)
         Dim Hex2 As Decimal = _hexmili1(2) * _txtnum(7)

@@ -32,21 +32,14 @@ Public Class torravel
         Dim font3size As Decimal = 12
         Dim fontksize As Decimal = 9
 
-        Dim sizes As New plan
-        sizes.add(CStr(companyframes))
-        sizes.add(CStr(companynames))
-        sizes.add(CStr(font3size))
-        sizes.add(CStr(fontksize))
+        pln.add(companyframes)
+        pln.add(companynames)
+        pln.add(font3size)
+        pln.add(fontksize)
 
-        Dim motsu As New plan
+        pln.gosic = "ＭＳ Ｐゴシック"
 
-        motsu.gosic = "ＭＳ Ｐゴシック"
-        Dim fontname As String = motsu.gosic
-
-        Dim fsty As New plan
-
-        fsty.fonts = FontStyle.Bold
-        Dim fstyle As FontStyle = fsty.fonts
+        pln.fonts = FontStyle.Bold
 
         ' The 186 x 273 frame starts at (12, 12) and ends at x = 198, y = 285, which the title
         ' block lines reuse as their right and bottom edges.
