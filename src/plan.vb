@@ -5,8 +5,8 @@ Public Class plan
     Dim r1 As Decimal
     Dim r2 As Decimal
     Dim dkp As Decimal
-    Dim sizpix As Decimal = 4 '単位pix長さ
-    Dim txtpix As Decimal = 4 '単位pix文字
+    Dim sizpix As Decimal = PIX_SIZE '単位pix長さ
+    Dim txtpix As Decimal = PIX_SIZE '単位pix文字
     ''' <summary>
     ''' These lists are Shared, so every plan instance reads and clears the same data.
     ''' </summary>

@@ -147,8 +147,8 @@ Public Class torravel
         g.DrawString(_materialcsv(1), font3, Brushes.Black, _
                 (71 * pixsize), (260 * pixsize))
         Dim framesize As Decimal
-        ' The scale is the eighth number divided by 4, so "8" prints as "2/1".
-        framesize = CDec(_txtnum(7)) / 4
+        ' The scale is the eighth number divided by the pixel size, so "8" prints as "2/1".
+        framesize = CDec(_txtnum(7)) / pixsize
         g.DrawString(framesize & "/1", companyframe, Brushes.Black, _
      (175 * pixsize), (246 * pixsize))
         Dim number As String
