@@ -11,7 +11,7 @@ Public Class plan
     ''' These lists are Shared, so every plan instance reads and clears the same data.
     ''' </summary>
     Private Shared _txt As New ArrayList
-    Private Shared _pbp As New ArrayList
+    Private Shared _pens As New ArrayList
     Private Shared _txtnum As New ArrayList '寸法入力
     Private Shared _hexmili1 As New ArrayList
     Private Shared _hexmili2 As New ArrayList
@@ -66,19 +66,19 @@ Public Class plan
         B1 = 577 / 1000
 
 
-        g.DrawLine(_pbp(1), nbase2 + naji, y - kj / 2, nbase2 + naji, y + kj / 2)
-        g.DrawLine(_pbp(1), nbase2, y - dkp / 2, nbase2, y + dkp / 2)
+        g.DrawLine(_pens(1), nbase2 + naji, y - kj / 2, nbase2 + naji, y + kj / 2)
+        g.DrawLine(_pens(1), nbase2, y - dkp / 2, nbase2, y + dkp / 2)
         ' B2 is where the 30° head chamfer reaches the corner height kj/2.
         B2 = nbase2 + (kj / 2 - dkp / 2) * B1
-        g.DrawLine(_pbp(1), nbase2, (y - dkp / 2), B2, (y - kj / 2))
-        g.DrawLine(_pbp(1), nbase2, (y + dkp / 2), B2, (y + kj / 2))
-        g.DrawLine(_pbp(1), B2, (y - kj / 2), nbase2 + naji, y - kj / 2)
-        g.DrawLine(_pbp(1), B2, (y + kj / 2), nbase2 + naji, y + kj / 2)
+        g.DrawLine(_pens(1), nbase2, (y - dkp / 2), B2, (y - kj / 2))
+        g.DrawLine(_pens(1), nbase2, (y + dkp / 2), B2, (y + kj / 2))
+        g.DrawLine(_pens(1), B2, (y - kj / 2), nbase2 + naji, y - kj / 2)
+        g.DrawLine(_pens(1), B2, (y + kj / 2), nbase2 + naji, y + kj / 2)
 
 
         hl = RG * B1
-        g.DrawLine(_pbp(1), B2, (y - hl / 2), nbase2 + naji, y - hl / 2)
-        g.DrawLine(_pbp(1), B2, (y + hl / 2), nbase2 + naji, y + hl / 2)
+        g.DrawLine(_pens(1), B2, (y - hl / 2), nbase2 + naji, y - hl / 2)
+        g.DrawLine(_pens(1), B2, (y + hl / 2), nbase2 + naji, y + hl / 2)
 
         n55 = (kj / 2 - dkp / 2) * B1
 
@@ -92,27 +92,27 @@ Public Class plan
 
         ' The box's left edge is nbase2, so angle 180° falls on the bearing face. The arc is
         ' centred on the face corner and spans the half-angle from aend.
-        g.DrawArc(_pbp(1), nbase2, (y - dkp / 2) - r1, r1 * 2, r1 * 2, 180 - seta_end, seta_end)
+        g.DrawArc(_pens(1), nbase2, (y - dkp / 2) - r1, r1 * 2, r1 * 2, 180 - seta_end, seta_end)
 
-        g.DrawArc(_pbp(1), nbase2, (y + dkp / 2) - r1, r1 * 2, r1 * 2, 180, seta_end)
+        g.DrawArc(_pens(1), nbase2, (y + dkp / 2) - r1, r1 * 2, r1 * 2, 180, seta_end)
 
         r2 = ((hl * hl) / 8) / n55 + n55 / 2
         Dim seta_end2 As Decimal = asnd()
         ' This arc is centred on the axis, so it sweeps twice the half-angle.
-        g.DrawArc(_pbp(1), nbase2, (y - r2), r2 * 2, r2 * 2, 180 - seta_end2, seta_end2 * 2)
+        g.DrawArc(_pens(1), nbase2, (y - r2), r2 * 2, r2 * 2, 180 - seta_end2, seta_end2 * 2)
 
         n = (CDec(_txtnum(1)) * CDec(_txtnum(7)))
         ' Lengths over 100 are drawn at 100 scaled units, and the break lines below mark the
         ' shortened shank.
         If CDec(_txtnum(1)) > 100 Then n = 100 * CDec(_txtnum(7))
-        g.DrawLine(_pbp(1), nbase2 + naji, y - Hex2 / 2, nbase2 + naji + n - C, y - Hex2 / 2)
-        g.DrawLine(_pbp(1), nbase2 + naji, y + Hex2 / 2, nbase2 + naji + n - C, y + Hex2 / 2)
-        g.DrawLine(_pbp(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n, y + Hex2 / 2 - C)
+        g.DrawLine(_pens(1), nbase2 + naji, y - Hex2 / 2, nbase2 + naji + n - C, y - Hex2 / 2)
+        g.DrawLine(_pens(1), nbase2 + naji, y + Hex2 / 2, nbase2 + naji + n - C, y + Hex2 / 2)
+        g.DrawLine(_pens(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n, y + Hex2 / 2 - C)
 
-        g.DrawLine(_pbp(1), nbase2 + naji + n - C, y - Hex2 / 2, nbase2 + naji + n, y - Hex2 / 2 + C)
-        g.DrawLine(_pbp(1), nbase2 + naji + n - C, y + Hex2 / 2, nbase2 + naji + n, y + Hex2 / 2 - C)
+        g.DrawLine(_pens(1), nbase2 + naji + n - C, y - Hex2 / 2, nbase2 + naji + n, y - Hex2 / 2 + C)
+        g.DrawLine(_pens(1), nbase2 + naji + n - C, y + Hex2 / 2, nbase2 + naji + n, y + Hex2 / 2 - C)
 
-        g.DrawLine(_pbp(1), nbase2 + naji + n - C, y - Hex2 / 2, nbase2 + naji + n - C, y + Hex2 / 2)
+        g.DrawLine(_pens(1), nbase2 + naji + n - C, y - Hex2 / 2, nbase2 + naji + n - C, y + Hex2 / 2)
 
         ' nejians returns the thread length. It is Nothing when _hexmili2(0) does not match
         ' "M" & _txtnum(0).
@@ -124,8 +124,8 @@ Public Class plan
 
         If CDec(_txtnum(1)) > 100 Then
 
-            g.DrawLine(_pbp(1), nbase2 + naji + ((n - mori) / 2) - 4 * C, y - Hex2 / 2, nbase2 + naji + ((n - mori) / 2) - (3 * C), y + Hex2 / 2)
-            g.DrawLine(_pbp(1), nbase2 + naji + ((n - mori) / 2) - 5 * C, y - Hex2 / 2, nbase2 + naji + ((n - mori) / 2) - (4 * C), y + Hex2 / 2)
+            g.DrawLine(_pens(1), nbase2 + naji + ((n - mori) / 2) - 4 * C, y - Hex2 / 2, nbase2 + naji + ((n - mori) / 2) - (3 * C), y + Hex2 / 2)
+            g.DrawLine(_pens(1), nbase2 + naji + ((n - mori) / 2) - 5 * C, y - Hex2 / 2, nbase2 + naji + ((n - mori) / 2) - (4 * C), y + Hex2 / 2)
 
         End If
 
@@ -135,21 +135,21 @@ Public Class plan
         ' appear. In between, neither set is drawn.
         If CDec(_txtnum(1)) < a + (2.5 * CDec(_hexmili1(14))) Then
 
-            g.DrawLine(_pbp(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n - mori + C, y - Hex2 / 2 + C) '面取り
-            g.DrawLine(_pbp(1), nbase2 + naji + n, y + Hex2 / 2 - C, nbase2 + naji + n - mori + C, y + Hex2 / 2 - C)
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori + C, y - Hex2 / 2 + C, nbase2 + naji + n - mori, y - Hex2 / 2)
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori + C, y + Hex2 / 2 - C, nbase2 + naji + n - mori, y + Hex2 / 2)
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori + C, y - Hex2 / 2 + C, nbase2 + naji + n - mori + C, y + Hex2 / 2 - C)
+            g.DrawLine(_pens(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n - mori + C, y - Hex2 / 2 + C) '面取り
+            g.DrawLine(_pens(1), nbase2 + naji + n, y + Hex2 / 2 - C, nbase2 + naji + n - mori + C, y + Hex2 / 2 - C)
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori + C, y - Hex2 / 2 + C, nbase2 + naji + n - mori, y - Hex2 / 2)
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori + C, y + Hex2 / 2 - C, nbase2 + naji + n - mori, y + Hex2 / 2)
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori + C, y - Hex2 / 2 + C, nbase2 + naji + n - mori + C, y + Hex2 / 2 - C)
 
         Else
-            g.DrawLine(_pbp(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n - mori - C, y - Hex2 / 2 + C) '面取り
-            g.DrawLine(_pbp(1), nbase2 + naji + n, y + Hex2 / 2 - C, nbase2 + naji + n - mori - C, y + Hex2 / 2 - C)
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori - C, y - Hex2 / 2 + C, nbase2 + naji + n - mori - 2 * C, y - Hex2 / 2)
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori - C, y + Hex2 / 2 - C, nbase2 + naji + n - mori - 2 * C, y + Hex2 / 2)
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori - C, y - Hex2 / 2 + C, nbase2 + naji + n - mori - C, y + Hex2 / 2 - C)
+            g.DrawLine(_pens(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n - mori - C, y - Hex2 / 2 + C) '面取り
+            g.DrawLine(_pens(1), nbase2 + naji + n, y + Hex2 / 2 - C, nbase2 + naji + n - mori - C, y + Hex2 / 2 - C)
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori - C, y - Hex2 / 2 + C, nbase2 + naji + n - mori - 2 * C, y - Hex2 / 2)
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori - C, y + Hex2 / 2 - C, nbase2 + naji + n - mori - 2 * C, y + Hex2 / 2)
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori - C, y - Hex2 / 2 + C, nbase2 + naji + n - mori - C, y + Hex2 / 2 - C)
         End If
 
-        g.DrawEllipse(_pbp(1), nbase - dkp / 2, y - dkp / 2, dkp, dkp)
+        g.DrawEllipse(_pens(1), nbase - dkp / 2, y - dkp / 2, dkp, dkp)
 
         Dim pn(6) As Point
         ' Point takes integers, so the hexagon corners are rounded to whole pixels.
@@ -161,76 +161,76 @@ Public Class plan
         pn(5) = New Point(nbase - RG / 2, y - hl / 2) '左上
         pn(6) = New Point(nbase, y - kj / 2) '左上
 
-        g.DrawPolygon(_pbp(1), pn)
+        g.DrawPolygon(_pens(1), pn)
 
-        g.DrawLine(_pbp(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n, y - dkp / 2 - 44 * sizpix) 'M12
-        g.DrawLine(_pbp(1), nbase2, y - dkp / 2, nbase2, y - dkp / 2 - 44 * sizpix) 'M10
-        g.DrawLine(_pbp(1), nbase2 + naji, y - kj / 2, nbase2 + naji, y - kj / 2 - 31 * sizpix) 'M10
+        g.DrawLine(_pens(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n, y - dkp / 2 - 44 * sizpix) 'M12
+        g.DrawLine(_pens(1), nbase2, y - dkp / 2, nbase2, y - dkp / 2 - 44 * sizpix) 'M10
+        g.DrawLine(_pens(1), nbase2 + naji, y - kj / 2, nbase2 + naji, y - kj / 2 - 31 * sizpix) 'M10
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori - C, y - Hex2 / 2, nbase2 + naji + n - mori - C, y - Hex2 / 2 - 24 * sizpix) 'M24
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori - C, y - Hex2 / 2, nbase2 + naji + n - mori - C, y - Hex2 / 2 - 24 * sizpix) 'M24
         End If
 
 
         ' 30度
-        g.DrawLine(_pbp(1), nbase2, y - dkp / 2, nbase2 - 10 * sizpix, y - dkp / 2)
-        g.DrawLine(_pbp(1), nbase2, y + dkp / 2, nbase2 - 10 * sizpix, y + dkp / 2)
+        g.DrawLine(_pens(1), nbase2, y - dkp / 2, nbase2 - 10 * sizpix, y - dkp / 2)
+        g.DrawLine(_pens(1), nbase2, y + dkp / 2, nbase2 - 10 * sizpix, y + dkp / 2)
         C2 = Math.Tan(Math.PI / 6) '30度
-        g.DrawLine(_pbp(1), nbase2, y + dkp / 2, nbase2, y + dkp / 2 + 15 * sizpix)
-        g.DrawLine(_pbp(1), nbase2, y + dkp / 2, nbase2 + C2 * (15 * sizpix), y + dkp / 2 + 15 * sizpix)
+        g.DrawLine(_pens(1), nbase2, y + dkp / 2, nbase2, y + dkp / 2 + 15 * sizpix)
+        g.DrawLine(_pens(1), nbase2, y + dkp / 2, nbase2 + C2 * (15 * sizpix), y + dkp / 2 + 15 * sizpix)
 
-        g.DrawLine(_pbp(1), nbase + RG / 2, y - hl / 2, nbase + RG / 2, y - hl / 2 - 17 * sizpix)
-        g.DrawLine(_pbp(1), nbase - RG / 2, y - hl / 2, nbase - RG / 2, y - hl / 2 - 17 * sizpix)
+        g.DrawLine(_pens(1), nbase + RG / 2, y - hl / 2, nbase + RG / 2, y - hl / 2 - 17 * sizpix)
+        g.DrawLine(_pens(1), nbase - RG / 2, y - hl / 2, nbase - RG / 2, y - hl / 2 - 17 * sizpix)
 
 
         ' The caps are set on the caller's pen object and stay on it after this call.
-        _pbp(1).CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
-        _pbp(1).CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
+        _pens(1).CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
+        _pens(1).CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
         A2 = 10 * sizpix
 
-        g.DrawArc(_pbp(1), nbase2 - A2, y + dkp / 2 - A2, A2 * 2, A2 * 2, 60, 30)
+        g.DrawArc(_pens(1), nbase2 - A2, y + dkp / 2 - A2, A2 * 2, A2 * 2, 60, 30)
 
-        g.DrawLine(_pbp(1), nbase2, y - Hex2 / 2 - 46 * sizpix, nbase2 + naji + n, y - Hex2 / 2 - 46 * sizpix)
-        g.DrawLine(_pbp(1), nbase2, y - dkp / 2 - 32 * sizpix, nbase2 + naji, y - dkp / 2 - 32 * sizpix) 'B
-        g.DrawLine(_pbp(1), nbase2 + naji, y - dkp / 2 - 32 * sizpix, nbase2 + naji + n, y - dkp / 2 - 32 * sizpix)
-        g.DrawLine(_pbp(1), nbase2 - 8 * sizpix, y - dkp / 2, nbase2 - 8 * sizpix, y + dkp / 2)
+        g.DrawLine(_pens(1), nbase2, y - Hex2 / 2 - 46 * sizpix, nbase2 + naji + n, y - Hex2 / 2 - 46 * sizpix)
+        g.DrawLine(_pens(1), nbase2, y - dkp / 2 - 32 * sizpix, nbase2 + naji, y - dkp / 2 - 32 * sizpix) 'B
+        g.DrawLine(_pens(1), nbase2 + naji, y - dkp / 2 - 32 * sizpix, nbase2 + naji + n, y - dkp / 2 - 32 * sizpix)
+        g.DrawLine(_pens(1), nbase2 - 8 * sizpix, y - dkp / 2, nbase2 - 8 * sizpix, y + dkp / 2)
 
 
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
-            g.DrawLine(_pbp(1), nbase2 + naji + n - mori - C, y - Hex2 / 2 - 23 * sizpix, nbase2 + naji + n, y - Hex2 / 2 - 23 * sizpix) 'B'
+            g.DrawLine(_pens(1), nbase2 + naji + n - mori - C, y - Hex2 / 2 - 23 * sizpix, nbase2 + naji + n, y - Hex2 / 2 - 23 * sizpix) 'B'
         End If
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
-            g.DrawLine(_pbp(1), nbase2 + naji + ((n - mori) / 2) - C, y - Hex2 / 2, nbase2 + naji + ((n - mori) / 2) - C, y + Hex2 / 2) 'D'
+            g.DrawLine(_pens(1), nbase2 + naji + ((n - mori) / 2) - C, y - Hex2 / 2, nbase2 + naji + ((n - mori) / 2) - C, y + Hex2 / 2) 'D'
         End If
-        g.DrawLine(_pbp(1), nbase + RG / 2, y - hl / 2 - 16 * sizpix, nbase - RG / 2, y - hl / 2 - 16 * sizpix) 'RD
+        g.DrawLine(_pens(1), nbase + RG / 2, y - hl / 2 - 16 * sizpix, nbase - RG / 2, y - hl / 2 - 16 * sizpix) 'RD
 
 
-        _pbp(1).CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
+        _pens(1).CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
         ' From here only the start is arrowed, so leader lines point at the feature.
-        _pbp(1).CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(0, 0)
+        _pens(1).CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(0, 0)
         ' This is a leader 10 units long at 60° from horizontal: 5 across and about 8.66 up.
         n2 = 10 * Math.Cos(Math.PI / 3) * sizpix
         n7 = 10 * Math.Sin(Math.PI / 3) * sizpix
-        g.DrawLine(_pbp(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n + n2, y - Hex2 / 2 - n7) '緑線
+        g.DrawLine(_pens(1), nbase2 + naji + n, y - Hex2 / 2 + C, nbase2 + naji + n + n2, y - Hex2 / 2 - n7) '緑線
 
         tapY = 4 * txtpix
         tapX = tapY * Math.Tan(Math.PI / 6)
-        g.DrawLine(_pbp(1), nbase2 + naji + n - 2 * C, y + Hex2 / 2, nbase2 + naji + n - 2 * C + tapX, y + Hex2 / 2 + tapY) 'TAP生成
+        g.DrawLine(_pens(1), nbase2 + naji + n - 2 * C, y + Hex2 / 2, nbase2 + naji + n - 2 * C + tapX, y + Hex2 / 2 + tapY) 'TAP生成
 
 
 
         n5 = 8 * Math.Sin(Math.PI / 6) * sizpix
         rY = 8 * Math.Cos(Math.PI / 6) * sizpix
-        g.DrawLine(_pbp(1), nbase2 + naji, y + Hex2 / 2, nbase2 + naji + n5, y + Hex2 / 2 + rY) 'R
+        g.DrawLine(_pens(1), nbase2 + naji, y + Hex2 / 2, nbase2 + naji + n5, y + Hex2 / 2 + rY) 'R
         n55 = 0.5 * C
         leadX = 30 * txtpix * Math.Tan(Math.PI / 6)
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
-            g.DrawLine(_pbp(1), nbase2 + naji + ((n - mori) / 2) - C, y + Hex2 / 2, nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 15 * txtpix)
-            ' _pbp(1) is replaced with a plain pen, so the horizontal underline under the Φ
+            g.DrawLine(_pens(1), nbase2 + naji + ((n - mori) / 2) - C, y + Hex2 / 2, nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 15 * txtpix)
+            ' _pens(1) is replaced with a plain pen, so the horizontal underline under the Φ
             ' label has no arrows. This happens only inside this branch.
-            _pbp(1) = New Pen(Color.Black, 2)
+            _pens(1) = New Pen(Color.Black, 2)
 
-            g.DrawLine(_pbp(1), nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 15 * txtpix, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 20 * txtpix, y + Hex2 / 2 + 15 * txtpix)
-            _pbp(1).Dispose()
+            g.DrawLine(_pens(1), nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 15 * txtpix, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 20 * txtpix, y + Hex2 / 2 + 15 * txtpix)
+            _pens(1).Dispose()
         End If
         g.DrawString("30°", Fff, Brushes.Black, nbase2, y + dkp / 2 + 11 * txtpix)
 
@@ -316,7 +316,7 @@ Public Class plan
         ' _txt is kept, so its first four entries set the fonts on every later call.
         g.Dispose()
         Finally
-        _pbp.Clear()
+        _pens.Clear()
         _txtnum.Clear()
         _hexmili1.Clear()
         _hexmili2.Clear()
@@ -376,8 +376,8 @@ Public Class plan
         _hexmili2.Add(item)
     End Sub
 
-    Public Sub depth(ByVal item As System.Drawing.Pen)
-        _pbp.Add(item)
+    Public Sub pens(ByVal item As System.Drawing.Pen)
+        _pens.Add(item)
     End Sub
 
     Public Sub add(ByVal item As String)

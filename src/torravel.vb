@@ -23,9 +23,9 @@ Public Class torravel
         Dim pen2 As New Pen(Color.Black, 2)
         Dim pen3 As New Pen(Color.Black, 3)
         Dim pln As New plan
-        pln.depth(pen)
-        pln.depth(pen2)
-        pln.depth(pen3)
+        pln.pens(pen)
+        pln.pens(pen2)
+        pln.pens(pen3)
 
         Dim companyframes As Decimal = 20
         Dim companynames As Decimal = 16
@@ -197,7 +197,7 @@ Public Class torravel
         companyframe.Dispose()
         font3.Dispose()
         fontk.Dispose()
-        ' pen2 stays undisposed, because plan draws with it as _pbp(1) after this call.
+        ' pen2 stays undisposed, because plan draws with it as _pens(1) after this call.
         pen.Dispose()
         pen3.Dispose()
         Finally
