@@ -10,20 +10,20 @@ Public Class plan
     ''' <summary>
     ''' These lists are Shared, so every plan instance reads and clears the same data.
     ''' </summary>
-    Private Shared _txt As New ArrayList
+    Private Shared _fontsizes As New ArrayList
     Private Shared _pens As New ArrayList
     Private Shared _txtnum As New ArrayList '寸法入力
     Private Shared _hexmili1 As New ArrayList
     Private Shared _hexmili2 As New ArrayList
-    Private Shared _gosic As String '図面表示するフォント
-    Private Shared _fonts As FontStyle '図面表示するフォントスタイル
+    Private Shared _fontname As String '図面表示するフォント
+    Private Shared _fontstyle As FontStyle '図面表示するフォントスタイル
 
     Public Sub doplan(ByVal g As Graphics)
         Try
-        Dim Ff As New Font(_gosic, CDec(_txt(0)), _fonts) 'フォント２
-        Dim Ff2 As New Font(_gosic, CDec(_txt(1)), _fonts) 'フォント３
-        Dim Fff As New Font(_gosic, CDec(_txt(2)), _fonts)
-        Dim Ffff As New Font(_gosic, CDec(_txt(3)), _fonts)
+        Dim companyframe As New Font(_fontname, CDec(_fontsizes(0)), _fontstyle)
+        Dim companyname As New Font(_fontname, CDec(_fontsizes(1)), _fontstyle)
+        Dim font3 As New Font(_fontname, CDec(_fontsizes(2)), _fontstyle)
+        Dim fontk As New Font(_fontname, CDec(_fontsizes(3)), _fontstyle)
         Dim y0 As Decimal = 120
         Dim y As Decimal = y0 * PIX_SIZE
 
@@ -232,16 +232,16 @@ Public Class plan
             g.DrawLine(_pens(1), nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 15 * txtpix, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 20 * txtpix, y + Hex2 / 2 + 15 * txtpix)
             _pens(1).Dispose()
         End If
-        g.DrawString("30°", Fff, Brushes.Black, nbase2, y + dkp / 2 + 11 * txtpix)
+        g.DrawString("30°", font3, Brushes.Black, nbase2, y + dkp / 2 + 11 * txtpix)
 
         ' The overall length including the head is shown in brackets, for example length 40
         ' with head 7 gives (47).
-        g.DrawString("(" & (CDec(_txtnum(1)) + CDec(_hexmili1(5))) & ")", Fff, Brushes.Black, (nbase2 + naji + n + nbase2) / 2 - 4 * txtpix, y - Hex2 / 2 - 50 * sizpix)
+        g.DrawString("(" & (CDec(_txtnum(1)) + CDec(_hexmili1(5))) & ")", font3, Brushes.Black, (nbase2 + naji + n + nbase2) / 2 - 4 * txtpix, y - Hex2 / 2 - 50 * sizpix)
         ' _txtnum(8) and _txtnum(9) nudge labels sideways in text units.
-        g.DrawString(_hexmili1(5), Fff, Brushes.Black, nbase2 + naji / 2 - 4 * txtpix + CDec(_txtnum(8)) * txtpix, y - dkp / 2 - 38 * txtpix)
-        g.DrawString(nejiM2, Ffff, Brushes.Black, nbase2 + naji / 2 + 0.5 * txtpix + CDec(_txtnum(8)) * txtpix, y - dkp / 2 - 39 * txtpix)
+        g.DrawString(_hexmili1(5), font3, Brushes.Black, nbase2 + naji / 2 - 4 * txtpix + CDec(_txtnum(8)) * txtpix, y - dkp / 2 - 38 * txtpix)
+        g.DrawString(nejiM2, fontk, Brushes.Black, nbase2 + naji / 2 + 0.5 * txtpix + CDec(_txtnum(8)) * txtpix, y - dkp / 2 - 39 * txtpix)
 
-        g.DrawString(CStr(CDec(_txtnum(1))), Fff, Brushes.Black, nbase2 + naji + n / 2 - 6 * txtpix, y - dkp / 2 - 36 * txtpix)
+        g.DrawString(CStr(CDec(_txtnum(1))), font3, Brushes.Black, nbase2 + naji + n / 2 - 6 * txtpix, y - dkp / 2 - 36 * txtpix)
 
         Dim Fxx As Decimal
         ' This shifts the tolerance text one text unit to the right for three-digit lengths.
@@ -254,50 +254,50 @@ Public Class plan
         ' Length tolerance is ±0.5 up to 50, ±0.7 up to 120 and ±0.9 up to 250. Above 250 no
         ' tolerance is printed.
         If CDec(_txtnum(1)) <= 50 Then
-            g.DrawString("±0.5", Ffff, Brushes.Black, nbase2 + naji + n / 2 + Fxx, y - dkp / 2 - 36 * txtpix)
+            g.DrawString("±0.5", fontk, Brushes.Black, nbase2 + naji + n / 2 + Fxx, y - dkp / 2 - 36 * txtpix)
         ElseIf CDec(_txtnum(1)) > 50 AndAlso CDec(_txtnum(1)) <= 120 Then
-            g.DrawString("±0.7", Ffff, Brushes.Black, nbase2 + naji + n / 2 + Fxx, y - dkp / 2 - 36 * txtpix)
+            g.DrawString("±0.7", fontk, Brushes.Black, nbase2 + naji + n / 2 + Fxx, y - dkp / 2 - 36 * txtpix)
         ElseIf CDec(_txtnum(1)) > 120 AndAlso CDec(_txtnum(1)) <= 250 Then
-            g.DrawString("±0.9", Ffff, Brushes.Black, nbase2 + naji + n / 2 + Fxx, y - dkp / 2 - 36 * txtpix)
+            g.DrawString("±0.9", fontk, Brushes.Black, nbase2 + naji + n / 2 + Fxx, y - dkp / 2 - 36 * txtpix)
         End If
 
         If CDec(_txtnum(1)) < a + (2.5 * CDec(_hexmili1(14))) Then
-            g.DrawString("全ネジ", Fff, Brushes.Black, nbase2 + naji + n / 2 + 1 * txtpix, y - Hex2 / 2 - 60 * sizpix)
+            g.DrawString("全ネジ", font3, Brushes.Black, nbase2 + naji + n / 2 + 1 * txtpix, y - Hex2 / 2 - 60 * sizpix)
         End If
-        g.DrawString("Ｃ" & _hexmili1(14), Fff, Brushes.Black, nbase2 + naji + n + n2 - 5 * txtpix, y - Hex2 / 2 - n7 - 4 * txtpix)
+        g.DrawString("Ｃ" & _hexmili1(14), font3, Brushes.Black, nbase2 + naji + n + n2 - 5 * txtpix, y - Hex2 / 2 - n7 - 4 * txtpix)
 
 
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
-            g.DrawString(nejiA, Fff, Brushes.Black, nbase2 + naji + n - mori / 2 - 3 * C, y - Hex2 / 2 - 23 * sizpix - 4 * txtpix) '3mm
+            g.DrawString(nejiA, font3, Brushes.Black, nbase2 + naji + n - mori / 2 - 3 * C, y - Hex2 / 2 - 23 * sizpix - 4 * txtpix) '3mm
         End If
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
 
             ' Thread-length tolerance is +3 up to 30, +4 up to 50 and +5 up to 80. Above 80
             ' only the length is printed.
             If 30 >= nejiA Then
-                g.DrawString(" 0", Ffff, Brushes.Black, nbase2 + naji + n - mori / 2 + 3 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 3 * txtpix)
-                g.DrawString("+3", Ffff, Brushes.Black, nbase2 + naji + n - mori / 2 + 2 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 6 * txtpix)
+                g.DrawString(" 0", fontk, Brushes.Black, nbase2 + naji + n - mori / 2 + 3 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 3 * txtpix)
+                g.DrawString("+3", fontk, Brushes.Black, nbase2 + naji + n - mori / 2 + 2 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 6 * txtpix)
             ElseIf nejiA > 30 AndAlso 50 >= nejiA Then
-                g.DrawString(" 0", Ffff, Brushes.Black, nbase2 + naji + n - mori / 2 + 3 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 3 * txtpix)
-                g.DrawString("+4", Ffff, Brushes.Black, nbase2 + naji + n - mori / 2 + 2 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 6 * txtpix)
+                g.DrawString(" 0", fontk, Brushes.Black, nbase2 + naji + n - mori / 2 + 3 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 3 * txtpix)
+                g.DrawString("+4", fontk, Brushes.Black, nbase2 + naji + n - mori / 2 + 2 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 6 * txtpix)
             ElseIf nejiA > 50 AndAlso 80 >= nejiA Then
-                g.DrawString(" 0", Ffff, Brushes.Black, nbase2 + naji + n - mori / 2 + 3 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 3 * txtpix)
-                g.DrawString("+5", Ffff, Brushes.Black, nbase2 + naji + n - mori / 2 + 2 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 6 * txtpix)
+                g.DrawString(" 0", fontk, Brushes.Black, nbase2 + naji + n - mori / 2 + 3 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 3 * txtpix)
+                g.DrawString("+5", fontk, Brushes.Black, nbase2 + naji + n - mori / 2 + 2 * txtpix - C, y - Hex2 / 2 - 23 * sizpix - 6 * txtpix)
             End If
 
         End If
 
-        g.DrawString("R" & nejiR, Fff, Brushes.Black, nbase2 + naji + n5 - 2 * txtpix, y + Hex2 / 2 + rY)
-        g.DrawString(MHx, Fff, Brushes.Black, nbase2 + naji + n - 2 * C + tapX - 3 * txtpix, y + Hex2 / 2 + tapY)
+        g.DrawString("R" & nejiR, font3, Brushes.Black, nbase2 + naji + n5 - 2 * txtpix, y + Hex2 / 2 + rY)
+        g.DrawString(MHx, font3, Brushes.Black, nbase2 + naji + n - 2 * C + tapX - 3 * txtpix, y + Hex2 / 2 + tapY)
 
-        g.DrawString(_hexmili1(7), Fff, Brushes.Black, nbase - 7 * txtpix, y - hl / 2 - 16 * sizpix - 5 * txtpix)
-        g.DrawString(RG2, Ffff, Brushes.Black, nbase + 1 * txtpix, y - hl / 2 - 16 * sizpix - 7 * txtpix) 'RG2
-        g.DrawString(RG3, Ffff, Brushes.Black, nbase - 1 * txtpix, y - hl / 2 - 16 * sizpix - 4 * txtpix)
+        g.DrawString(_hexmili1(7), font3, Brushes.Black, nbase - 7 * txtpix, y - hl / 2 - 16 * sizpix - 5 * txtpix)
+        g.DrawString(RG2, fontk, Brushes.Black, nbase + 1 * txtpix, y - hl / 2 - 16 * sizpix - 7 * txtpix) 'RG2
+        g.DrawString(RG3, fontk, Brushes.Black, nbase - 1 * txtpix, y - hl / 2 - 16 * sizpix - 4 * txtpix)
 
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
-            g.DrawString("Φ" & _hexmili1(2), Fff, Brushes.Black, nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 11 * txtpix)
-            g.DrawString(shita, Ffff, Brushes.Black, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 12 * txtpix, y + Hex2 / 2 + 9 * txtpix)
-            g.DrawString(shita2, Ffff, Brushes.Black, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 10 * txtpix, y + Hex2 / 2 + 12 * txtpix)
+            g.DrawString("Φ" & _hexmili1(2), font3, Brushes.Black, nbase2 + naji + ((n - mori) / 2) + n55 + leadX, y + Hex2 / 2 + 11 * txtpix)
+            g.DrawString(shita, fontk, Brushes.Black, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 12 * txtpix, y + Hex2 / 2 + 9 * txtpix)
+            g.DrawString(shita2, fontk, Brushes.Black, nbase2 + naji + ((n - mori) / 2) + n55 + leadX + 10 * txtpix, y + Hex2 / 2 + 12 * txtpix)
         End If
 
         g.TranslateTransform(nbase2 - 15 * txtpix + CDec(_txtnum(9)) * txtpix, y + 6 * txtpix)
@@ -305,15 +305,15 @@ Public Class plan
         ' left of the bearing face. The transform is left in place because the Graphics is
         ' disposed next.
         g.RotateTransform(270)
-        g.DrawString("Φ" & _hexmili1(11), Fff, Brushes.Black, 0, 0)
+        g.DrawString("Φ" & _hexmili1(11), font3, Brushes.Black, 0, 0)
 
-        Ff.Dispose()
-        Ff2.Dispose()
-        Fff.Dispose()
-        Ffff.Dispose()
+        companyframe.Dispose()
+        companyname.Dispose()
+        font3.Dispose()
+        fontk.Dispose()
         ' This disposes the caller's Graphics, and the four lists are emptied, also when an item
         ' cannot be read, so every call needs a fresh Graphics and the data must be loaded again.
-        ' _txt is kept, so its first four entries set the fonts on every later call.
+        ' _fontsizes is kept, so its first four entries set the fonts on every later call.
         g.Dispose()
         Finally
         _pens.Clear()
@@ -380,24 +380,24 @@ Public Class plan
         _pens.Add(item)
     End Sub
 
-    Public Sub add(ByVal item As String)
-        _txt.Add(item)
+    Public Sub fontsizes(ByVal item As String)
+        _fontsizes.Add(item)
     End Sub
 
-    Public Property gosic() As String
+    Public Property fontname() As String
         Get
-            Return _gosic
+            Return _fontname
         End Get
         Set(ByVal value As String)
-            _gosic = value
+            _fontname = value
         End Set
     End Property
-    Public Property fonts() As FontStyle
+    Public Property fontstyle() As FontStyle
         Get
-            Return _fonts
+            Return _fontstyle
         End Get
         Set(ByVal value As FontStyle)
-            _fonts = value
+            _fontstyle = value
         End Set
     End Property
 

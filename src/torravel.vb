@@ -32,14 +32,14 @@ Public Class torravel
         Dim font3size As Decimal = 12
         Dim fontksize As Decimal = 9
 
-        pln.add(companyframes)
-        pln.add(companynames)
-        pln.add(font3size)
-        pln.add(fontksize)
+        pln.fontsizes(companyframes)
+        pln.fontsizes(companynames)
+        pln.fontsizes(font3size)
+        pln.fontsizes(fontksize)
 
-        pln.gosic = "ＭＳ Ｐゴシック"
+        pln.fontname = "ＭＳ Ｐゴシック"
 
-        pln.fonts = FontStyle.Bold
+        pln.fontstyle = FontStyle.Bold
 
         ' The 186 x 273 frame starts at (12, 12) and ends at x = 198, y = 285, which the title
         ' block lines reuse as their right and bottom edges.
