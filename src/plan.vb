@@ -48,7 +48,7 @@ Public Class plan
 
         Dim n7 As Decimal
         Dim n As Decimal
-        Dim n5 As Decimal
+        Dim rX As Decimal
         Dim n2 As Decimal
 
         Dim n55 As Decimal '30度外接半径
@@ -218,9 +218,9 @@ Public Class plan
 
 
 
-        n5 = 8 * Math.Sin(Math.PI / 6) * sizpix
+        rX = 8 * Math.Sin(Math.PI / 6) * sizpix
         rY = 8 * Math.Cos(Math.PI / 6) * sizpix
-        g.DrawLine(_pens(1), nbase2 + naji, y + Hex2 / 2, nbase2 + naji + n5, y + Hex2 / 2 + rY) 'R
+        g.DrawLine(_pens(1), nbase2 + naji, y + Hex2 / 2, nbase2 + naji + rX, y + Hex2 / 2 + rY) 'R
         n55 = 0.5 * C
         leadX = 30 * txtpix * Math.Tan(Math.PI / 6)
         If CDec(_txtnum(1)) > a + 3 * CDec(_hexmili1(14)) Then
@@ -287,7 +287,7 @@ Public Class plan
 
         End If
 
-        g.DrawString("R" & nejiR, font3, Brushes.Black, nbase2 + naji + n5 - 2 * txtpix, y + Hex2 / 2 + rY)
+        g.DrawString("R" & nejiR, font3, Brushes.Black, nbase2 + naji + rX - 2 * txtpix, y + Hex2 / 2 + rY)
         g.DrawString(MHx, font3, Brushes.Black, nbase2 + naji + n - 2 * C + tapX - 3 * txtpix, y + Hex2 / 2 + tapY)
 
         g.DrawString(_hexmili1(7), font3, Brushes.Black, nbase - 7 * txtpix, y - hl / 2 - 16 * sizpix - 5 * txtpix)
