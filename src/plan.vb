@@ -350,15 +350,13 @@ Public Class plan
         ' This is the half-angle in degrees of the arc through chord hl on radius r2. It needs
         ' r2 ≥ hl/2, or Asin has no real result.
         Dim s As Decimal = ((hl / 2) / r2)
-        Dim x As Decimal = Math.Asin(s) * (180 / Math.PI)
-        Return x
+        Return Math.Asin(s) * (180 / Math.PI)
     End Function
 
 
     Private Function aend() As Decimal
         Dim s As Decimal = ((dkp / 2 - hl / 2) / r1)
-        Dim x As Decimal = Math.Asin(s) * (180 / Math.PI)
-        Return x
+        Return Math.Asin(s) * (180 / Math.PI)
     End Function
 
     ''' <summary>
